@@ -415,7 +415,7 @@ Friend NotInheritable Class ClsUdp
                             Dim lDistant As ClsDistant = GetDistant(lAncPseudo, lRemoteIP)
                             If lDistant IsNot Nothing Then msLstDistant.Remove(lDistant)
                         ElseIf lNewPseudo <> "" And lAncPseudo = "" Then
-                            NHLog.AddLog("ReceptUdp", "Ajout d'un client : {0}", Add(New ClsDistant(lRemoteIP, lNewPseudo)), NHLog.EPrio.Important)
+                            If GetDistant(lNewPseudo, lRemoteIP) Is Nothing Then NHLog.AddLog("ReceptUdp", "Ajout d'un client : {0}", Add(New ClsDistant(lRemoteIP, lNewPseudo)), NHLog.EPrio.Important)
                         Else
                             Dim lDistant As ClsDistant = GetDistant(lAncPseudo, lRemoteIP)
                             If lDistant IsNot Nothing Then
@@ -453,7 +453,7 @@ Friend NotInheritable Class ClsUdp
                         Else
                             ' liste de pseudo
                             For Each lDist In lDestination.Split(";"c)
-                                If Not msPseudo.ToLower.IndexOf(lDist.ToLower) = -1 Or lDist.ToLower = msPseudo.ToLower Then lDestination = Pseudo
+                                If Not msPseudo.ToLower.IndexOf(lDist.ToLower) = -1 Or msPseudo.ToLower Like lDist.ToLower Then lDestination = Pseudo
                             Next
                         End If
 

@@ -7,4 +7,9 @@ Option Infer Off
 ''' </summary>
 Friend Class FrmAck
 
+    Private Sub CmdClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CmdClose.Click
+        ' The form is shown modeless, so DialogResult alone does not close it.
+        Close()
+    End Sub
+
 End Class

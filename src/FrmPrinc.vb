@@ -16,7 +16,8 @@ Friend Class FrmPrinc
         TxtActPseudo.Text = ClsUdp.Pseudo
         GPLog.Visible = My.Settings.ShowLog
 
-        ' Keys are "00" to "11" and "Msg", each with a "Not" variant for the disconnected state.
+        ' Keys are "00" to "11", "p" for more peers and "Msg", each with a "Not" variant for the
+        ' disconnected state.
         mLstIcons.Add("00", Icon.FromHandle(My.Resources.Task0.GetHicon()))
         mLstIcons.Add("01", Icon.FromHandle(My.Resources.Task1.GetHicon()))
         mLstIcons.Add("02", Icon.FromHandle(My.Resources.Task2.GetHicon()))
@@ -29,6 +30,7 @@ Friend Class FrmPrinc
         mLstIcons.Add("09", Icon.FromHandle(My.Resources.Task9.GetHicon()))
         mLstIcons.Add("10", Icon.FromHandle(My.Resources.Task10.GetHicon()))
         mLstIcons.Add("11", Icon.FromHandle(My.Resources.Task11.GetHicon()))
+        mLstIcons.Add("p", Icon.FromHandle(My.Resources.Taskp.GetHicon()))
         mLstIcons.Add("Msg", Icon.FromHandle(My.Resources.TaskReceive.GetHicon()))
         mLstIcons.Add("00Not", Icon.FromHandle(My.Resources.Task0Not.GetHicon()))
         mLstIcons.Add("01Not", Icon.FromHandle(My.Resources.Task1Not.GetHicon()))
@@ -42,6 +44,7 @@ Friend Class FrmPrinc
         mLstIcons.Add("09Not", Icon.FromHandle(My.Resources.Task9Not.GetHicon()))
         mLstIcons.Add("10Not", Icon.FromHandle(My.Resources.Task10Not.GetHicon()))
         mLstIcons.Add("11Not", Icon.FromHandle(My.Resources.Task11Not.GetHicon()))
+        mLstIcons.Add("pNot", Icon.FromHandle(My.Resources.TaskpNot.GetHicon()))
         mLstIcons.Add("MsgNot", Icon.FromHandle(My.Resources.TaskReceiveNot.GetHicon()))
 
         ' These events can arrive off the UI thread, so each handler marshals itself through
@@ -82,8 +85,9 @@ Friend Class FrmPrinc
         Else
             Dim newIcon As Icon = Nothing
             ' Two-digit client count used as the icon key, e.g. 3 clients gives "03" and 10 gives
-            ' "10".
+            ' "10"; more than 11 clients give "p".
             Dim newIconId As String = Strings.Right("0" & ClsUdp.Distants.Count, 2)
+            If ClsUdp.Distants.Count > 11 Then newIconId = "p"
             ' Unread messages replace the count in the icon. "Not" is appended afterwards, so a
             ' disconnected state with messages gives "MsgNot".
             If ClsUdp.Messages.Count > 0 Then
