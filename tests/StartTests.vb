@@ -1,0 +1,75 @@
+Imports System.IO
+Imports ElveVel.My
+
+''' <summary>Jobs 1, 16 and 17: the program as it is started, its log and its saved settings.</summary>
+Public Class StartTests
+
+    <Fact>
+    Public Sub MainWindowOpensWithTrayIconPopupsAndJournal()
+        UI(Sub()
+               Assert.StartsWith("ElveVel V1.03", Main.Text)
+               Assert.True(Main.NI.Visible)
+               Assert.NotNull(Main.NI.Icon)
+               Assert.Contains(Application.OpenForms.Cast(Of Form), Function(f) TypeOf f Is FrmPopup)
+               Assert.Equal(Settings.ShowLog, Main.GPLog.Visible)
+           End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ExeStartsFromItsSettingsAnnouncesLogsAndStaysSingle()
+        Dim lExe As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ElveVel.exe")
+        Dim lHome As String = Path.Combine(Path.GetTempPath(), "ElveVel-" & Guid.NewGuid.ToString("N"))
+        Dim lPort As Integer = FreePort()
+        Dim lHash As String = String.Concat(Security.Cryptography.SHA1.Create.ComputeHash(Text.Encoding.UTF8.GetBytes("file://" & lExe)).Select(Function(b) b.ToString("x2")))
+        Dim lDir As String = Path.Combine(lHome, ".local", "share", "ElveVel")
+        Directory.CreateDirectory(Path.Combine(lDir, "ElveVel.exe_Url_" & lHash))
+        File.WriteAllText(Path.Combine(lDir, "ElveVel.exe_Url_" & lHash, "user.config"), String.Format(
+            "<?xml version=""1.0"" encoding=""utf-8""?><configuration><configSections><sectionGroup name=""userSettings"" type=""System.Configuration.UserSettingsGroup, System, Version=4.0.0.0, Culture=neutral, PublicKeyToken=b77a5c561934e089"">" &
+            "<section name=""ElveVel.My.MySettings"" type=""System.Configuration.ClientSettingsSection, System, Version=4.0.0.0, Culture=neutral, PublicKeyToken=b77a5c561934e089"" requirePermission=""false"" /></sectionGroup></configSections>" &
+            "<userSettings><ElveVel.My.MySettings><setting name=""IPListen"" serializeAs=""String""><value>127.0.0.1</value></setting><setting name=""PortListen"" serializeAs=""String""><value>{0}</value></setting>" &
+            "<setting name=""Pseudo"" serializeAs=""String""><value>Zoe</value></setting></ElveVel.My.MySettings></userSettings></configuration>", lPort))
+        Dim lLog As String = Path.Combine(lDir, "ElveVel.log")
+        Using lNet As New Peer(lPort)
+            Dim lFirst As Diagnostics.Process = StartExe(lExe, lHome)
+            Try
+                Assert.True(lNet.Receives(Datagram(2, "", "Zoe")))
+                Assert.True(lNet.Receives(Datagram(0, "*")))
+                Assert.Contains("Ouverture du journal : ElveVel 1.03", ReadLog(lLog))
+                Dim lSecond As Diagnostics.Process = StartExe(lExe, lHome)
+                Assert.True(lSecond.WaitForExit(30000))
+                Assert.True(WaitFor(Function() ReadLog(lLog).Contains("Démarrage d'une nouvelle instance")))
+                Assert.False(lFirst.HasExited)
+            Finally
+                lFirst.Kill()
+                lFirst.WaitForExit(5000)
+            End Try
+        End Using
+        Directory.Delete(lHome, True)
+    End Sub
+
+    Private Function StartExe(pExe As String, pHome As String) As Diagnostics.Process
+        Dim lInfo As New Diagnostics.ProcessStartInfo("mono", """" & pExe & """") With {.UseShellExecute = False}
+        lInfo.EnvironmentVariables("HOME") = pHome
+        lInfo.EnvironmentVariables.Remove("XDG_DATA_HOME")
+        Return Diagnostics.Process.Start(lInfo)
+    End Function
+
+    Private Function ReadLog(pLog As String) As String
+        If Not File.Exists(pLog) Then Return ""
+        Using lReader As New StreamReader(New FileStream(pLog, FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
+            Return lReader.ReadToEnd
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub SettingsAtTheirDefaultAreSavedAndReadBack()
+        Dim lFirst As New MySettings
+        lFirst.Reset()
+        lFirst.IPTTL = 33
+        lFirst.Save()
+        Dim lSecond As New MySettings
+        Assert.Equal("255.255.255.255", lSecond.IPListen)
+        Assert.Equal(33, lSecond.IPTTL)
+        Assert.Equal(CUShort(7000), lSecond.PortListen)
+    End Sub
+End Class
