@@ -40,7 +40,7 @@ Public Class StartTests
                 Assert.True(WaitFor(Function() ReadLog(lLog).Contains("Démarrage d'une nouvelle instance")))
                 Assert.False(lFirst.HasExited)
             Finally
-                lFirst.Kill()
+                If Not lFirst.HasExited Then lFirst.Kill()
                 lFirst.WaitForExit(5000)
             End Try
         End Using
@@ -62,14 +62,41 @@ Public Class StartTests
     End Function
 
     <Fact>
-    Public Sub SettingsAtTheirDefaultAreSavedAndReadBack()
-        Dim lFirst As New MySettings
-        lFirst.Reset()
-        lFirst.IPTTL = 33
-        lFirst.Save()
-        Dim lSecond As New MySettings
-        Assert.Equal("255.255.255.255", lSecond.IPListen)
-        Assert.Equal(33, lSecond.IPTTL)
-        Assert.Equal(CUShort(7000), lSecond.PortListen)
+    Public Sub SettingsAtTheirDefaultAreSavedWithTheirValue()
+        ' From a new user.config: every setting but one still holds its default.
+        Dim lSettings As New MySettings
+        lSettings.Save()
+        Dim lFile As String = Directory.GetFiles(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "user.config", SearchOption.AllDirectories).OrderBy(Function(f) File.GetLastWriteTimeUtc(f)).Last
+        File.Delete(lFile)
+        lSettings = New MySettings
+        lSettings.IPTTL = 33
+        lSettings.Save()
+        Dim lSaved = XDocument.Load(lFile).Descendants("setting").ToDictionary(Function(e) e.Attribute("name").Value, Function(e) e.Element("value").Value.Trim)
+        Assert.Equal("33", lSaved("IPTTL"))
+        Assert.Equal("255.255.255.255", lSaved("IPListen"))
+        Assert.Equal("7000", lSaved("PortListen"))
+    End Sub
+
+    <Fact>
+    Public Sub LogIsOpenedAtStartupAndClosedAtShutdown()
+        Dim lLog As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "ElveVel", "ElveVel.log")
+        Dim lFlags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Dim lBase As Type = GetType(Microsoft.VisualBasic.ApplicationServices.WindowsFormsApplicationBase)
+        lBase.GetMethod("OnStartup", lFlags).Invoke(MyProject.Application, {New Microsoft.VisualBasic.ApplicationServices.StartupEventArgs(New ObjectModel.ReadOnlyCollection(Of String)({}))})
+        lBase.GetMethod("OnShutdown", lFlags).Invoke(MyProject.Application, Nothing)
+        Dim lLines() As String = ReadLog(lLog).Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
+        Assert.Contains("Ouverture du journal : ElveVel 1.03", lLines.Last(Function(l) l.Contains("Ouverture")))
+        Assert.Contains("Fermeture du journal", lLines.Last)
+    End Sub
+
+    <Fact>
+    Public Sub UnhandledExceptionIsLoggedAndTheUserMayQuit()
+        Dim lArgs As New Microsoft.VisualBasic.ApplicationServices.UnhandledExceptionEventArgs(False, New InvalidOperationException("Essai"))
+        Dim lRaise As Reflection.MethodInfo = GetType(Microsoft.VisualBasic.ApplicationServices.WindowsFormsApplicationBase).GetMethod("OnUnhandledException", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        ClickLater(Sub() lRaise.Invoke(MyProject.Application, {lArgs}))
+        Dim lAsk As Form = Dialog()
+        UI(Sub() lAsk.DialogResult = DialogResult.Yes)
+        Assert.True(WaitFor(Function() lArgs.ExitApplication))
+        Assert.Contains("Exception non gérée : System.InvalidOperationException: Essai", Journal())
     End Sub
 End Class

@@ -62,10 +62,10 @@ Public Class UdpTests
     End Sub
 
     <Fact>
-    Public Sub TwelvePeersShowTheManyPeersIcon()
+    Public Sub MoreThanElevenPeersShowTheManyPeersIcon()
         Dim lPeers As New List(Of Peer)
         Try
-            While ClsUdp.Distants.Count < 12
+            While ClsUdp.Distants.Count < 13
                 Dim lPeer As New Peer
                 lPeers.Add(lPeer)
                 lPeer.Send(2, "", "P" & lPeers.Count)
