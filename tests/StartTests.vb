@@ -82,8 +82,14 @@ Public Class StartTests
         Dim lLog As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "ElveVel", "ElveVel.log")
         Dim lFlags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
         Dim lBase As Type = GetType(Microsoft.VisualBasic.ApplicationServices.WindowsFormsApplicationBase)
-        lBase.GetMethod("OnStartup", lFlags).Invoke(MyProject.Application, {New Microsoft.VisualBasic.ApplicationServices.StartupEventArgs(New ObjectModel.ReadOnlyCollection(Of String)({}))})
-        lBase.GetMethod("OnShutdown", lFlags).Invoke(MyProject.Application, Nothing)
+        Try
+            lBase.GetMethod("OnStartup", lFlags).Invoke(MyProject.Application, {New Microsoft.VisualBasic.ApplicationServices.StartupEventArgs(New ObjectModel.ReadOnlyCollection(Of String)({}))})
+            lBase.GetMethod("OnShutdown", lFlags).Invoke(MyProject.Application, Nothing)
+        Finally
+            ' Startup reads the machine's network state; the other tests need it up.
+            NetworkAvailable = True
+            Online()
+        End Try
         Dim lLines() As String = ReadLog(lLog).Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
         Assert.Contains("Ouverture du journal : ElveVel 1.03", lLines.Last(Function(l) l.Contains("Ouverture")))
         Assert.Contains("Fermeture du journal", lLines.Last)
