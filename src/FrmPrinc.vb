@@ -76,6 +76,9 @@ Friend Class FrmPrinc
     Private Sub FrmPrinc_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         ' Stops the background threads once the form has really closed.
         ClsBaseThread.StopAllThreads(True, False, False)
+        ' Removed from the tray while the message loop still runs: under Mono, a tray icon left to
+        ' the finalizer waits forever for the tray's answer and keeps the process alive.
+        NI.Dispose()
     End Sub
 
 
