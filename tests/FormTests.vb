@@ -287,13 +287,14 @@ Public Class FormTests
         Dim lPipe As String = IO.Path.Combine(IO.Path.GetTempPath(), "ElveVel-" & Port & ".wav")
         Diagnostics.Process.Start("mkfifo", lPipe).WaitForExit()
         Settings.SoundMsg = lPipe
+        Dim lWriter As Diagnostics.Process = Nothing
         Try
             Using lBob As New Peer
                 Settings.Sons = ESound.Aucun
                 lBob.Send(3, "Bob", "Moi", "silence")
                 ' A process of its own writes a short silent sound into it, once a reader opens it.
                 IO.File.WriteAllBytes(lPipe & ".src", Wav)
-                Dim lWriter As Diagnostics.Process = Diagnostics.Process.Start("sh", String.Format("-c ""cat '{0}.src' > '{0}'""", lPipe))
+                lWriter = Diagnostics.Process.Start("sh", String.Format("-c ""cat '{0}.src' > '{0}'""", lPipe))
                 Assert.True(WaitFor(Function() UI(Function() Main.TxtMessage.Text) = "silence"))
                 Assert.False(lWriter.WaitForExit(1000))
                 Settings.Sons = ESound.Message
@@ -303,6 +304,7 @@ Public Class FormTests
         Finally
             Settings.SoundMsg = ""
             Settings.Sons = ESound.Aucun
+            If lWriter IsNot Nothing AndAlso Not lWriter.HasExited Then lWriter.Kill()
             IO.File.Delete(lPipe)
             IO.File.Delete(lPipe & ".src")
         End Try

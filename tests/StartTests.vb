@@ -31,16 +31,19 @@ Public Class StartTests
         Dim lLog As String = Path.Combine(lDir, "ElveVel.log")
         Using lNet As New Peer(lPort)
             Dim lFirst As Diagnostics.Process = StartExe(lExe, lHome)
+            Dim lSecond As Diagnostics.Process = Nothing
             Try
                 Assert.True(lNet.Receives(Datagram(2, "", "Zoe")))
                 Assert.True(lNet.Receives(Datagram(0, "*")))
                 Assert.Contains("Ouverture du journal : ElveVel 1.03", ReadLog(lLog))
-                Dim lSecond As Diagnostics.Process = StartExe(lExe, lHome)
+                lSecond = StartExe(lExe, lHome)
                 Assert.True(lSecond.WaitForExit(30000))
                 Assert.True(WaitFor(Function() ReadLog(lLog).Contains("Démarrage d'une nouvelle instance")))
                 Assert.False(lFirst.HasExited)
             Finally
-                If Not lFirst.HasExited Then lFirst.Kill()
+                For Each lProcess As Diagnostics.Process In {lFirst, lSecond}
+                    If lProcess IsNot Nothing AndAlso Not lProcess.HasExited Then lProcess.Kill()
+                Next
                 lFirst.WaitForExit(5000)
             End Try
         End Using
