@@ -66,8 +66,10 @@ Public Class StartTests
 
     <Fact>
     Public Sub SettingsAtTheirDefaultAreSavedWithTheirValue()
-        ' From a new user.config: every setting but one still holds its default.
+        ' From a new user.config: every setting but one still holds its default. Mono writes no
+        ' file for a save with nothing changed, so a changed value makes the first one.
         Dim lSettings As New MySettings
+        lSettings.IPTTL = 34
         lSettings.Save()
         Dim lFile As String = Directory.GetFiles(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "user.config", SearchOption.AllDirectories).OrderBy(Function(f) File.GetLastWriteTimeUtc(f)).Last
         File.Delete(lFile)
