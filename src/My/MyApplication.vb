@@ -22,6 +22,8 @@ Namespace My
             ' Initialise les variables et les événements
             NetworkAvailable = My.Computer.Network.IsAvailable
             NHLog.NHLog.AddLog("Application", "NetworkAvailable : {0}", NetworkAvailable, NHLog.NHLog.EPrio.Info)
+            ' Mono's runtime never raises Me.NetworkAvailabilityChanged: System.Net's event is handed on.
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then AddHandler Net.NetworkInformation.NetworkChange.NetworkAvailabilityChanged, Sub(s, a) MyApplication_NetworkAvailabilityChanged(s, New Microsoft.VisualBasic.Devices.NetworkAvailableEventArgs(a.IsAvailable))
 
             AddHandler My.Settings.SettingChanging, AddressOf Setting_SettingChanging
             AddHandler My.Settings.SettingsLoaded, AddressOf Setting_SettingsLoaded
