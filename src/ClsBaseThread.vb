@@ -10,14 +10,18 @@ Friend MustInherit Class ClsBaseThread
     Private mThread As Thread
     ''' <summary>
     ''' Add and Remove are called from the worker threads themselves, so the list changes while
-    ''' other threads read it.
+    ''' other threads read it: each change and each walk through it holds its lock.
     ''' </summary>
     Private Shared msLstThread As New List(Of ClsBaseThread)
     Private Shared Sub Add(ByVal pObj As ClsBaseThread)
-        msLstThread.Add(pObj)
+        SyncLock msLstThread
+            msLstThread.Add(pObj)
+        End SyncLock
     End Sub
     Private Shared Sub Remove(ByVal pObj As ClsBaseThread)
-        msLstThread.Remove(pObj)
+        SyncLock msLstThread
+            msLstThread.Remove(pObj)
+        End SyncLock
     End Sub
     Protected Shared msCanRun As Boolean = True
     Protected mCanRun As Boolean = True
@@ -34,7 +38,8 @@ Friend MustInherit Class ClsBaseThread
     Protected MustOverride Function ProErrThread(ByVal pEx As Exception) As Boolean
     Friend Shared Sub StopAllThreads(Optional ByVal pDefinitive As Boolean = True, Optional ByVal pWait As Boolean = False, Optional ByVal pHurry As Boolean = False)
         NHLog.NHLog.AddLog("ClsBaseThread.StopAllThreads", "Params : Definitive {0}, Wait {1}, Hurry {2}", pDefinitive, pWait, pHurry, NHLog.NHLog.EPrio.Info)
-        msCanRun = pDefinitive
+        ' A definitive stop keeps new workers from running; a temporary one lets them run.
+        msCanRun = Not pDefinitive
         If pWait Then
             ' Each StopThread(True) blocks until that worker is dead and has removed itself.
             ' Errors are swallowed so that a list emptied meanwhile cannot break the loop.
@@ -49,30 +54,36 @@ Friend MustInherit Class ClsBaseThread
             ' Iterates a snapshot because workers remove themselves from the live list on their
             ' own threads.
             Dim mLst As New List(Of ClsBaseThread)
-            mLst.AddRange(msLstThread)
+            SyncLock msLstThread
+                mLst.AddRange(msLstThread)
+            End SyncLock
             For Each mThread As ClsBaseThread In mLst
                 mThread.StopThread(False, False)
             Next
         End If
     End Sub
-    'GetObjects of all type
+    'GetObjects of the given type (and of the types derived from it)
     Friend Shared Function GetObjects(ByVal [Object] As Type) As List(Of ClsBaseThread)
         Dim mLst As New List(Of ClsBaseThread)
-        For Each mThread As ClsBaseThread In msLstThread
-            If TypeOf mThread Is [Object] Then
-                mLst.Add(mThread)
-            End If
-        Next
+        SyncLock msLstThread
+            For Each mThread As ClsBaseThread In msLstThread
+                If [Object].IsInstanceOfType(mThread) Then
+                    mLst.Add(mThread)
+                End If
+            Next
+        End SyncLock
         Return mLst
     End Function
     ''' <summary>Retourne la liste des objets spécifiés</summary>
     Friend Shared Function GetObjects(Of T As {ClsBaseThread})() As List(Of T)
         Dim mLst As New List(Of T)
-        For Each mThread As ClsBaseThread In msLstThread
-            If TypeOf mThread Is T Then
-                mLst.Add(mThread)
-            End If
-        Next
+        SyncLock msLstThread
+            For Each mThread As ClsBaseThread In msLstThread
+                If TypeOf mThread Is T Then
+                    mLst.Add(mThread)
+                End If
+            Next
+        End SyncLock
         Return mLst
     End Function
     Protected Shared Sub Sleep(ByVal pTime As Integer)
@@ -128,7 +139,9 @@ Friend MustInherit Class ClsBaseThread
         If pWait Then
             Dim mCheckTime As Integer = Environment.TickCount
             While Not mThread Is Nothing AndAlso mThread.IsAlive
-                If pHurry AndAlso (Environment.TickCount - 5000) < mCheckTime Then
+                ' After 5 s without an end, a hurried stop aborts the thread (again every 5 s). The
+                ' elapsed time is taken modulo 2^32, as the tick count wraps after 24.9 days.
+                If pHurry AndAlso ((CLng(Environment.TickCount) - mCheckTime) And &HFFFFFFFFL) > 5000 Then
                     mCheckTime = Environment.TickCount
                     mThread.Abort()
                 Else

@@ -28,7 +28,8 @@ Friend NotInheritable Class ClsUdp
         End Function
 
         Public Function Expired() As Boolean
-            Dim lRes As Boolean = ((Environment.TickCount - LastRefresh) < (My.Settings.NbRefreshBeforeDel * My.Settings.IntervalRefreshList * 1000))
+            ' Elapsed ms modulo 2^32: the tick count wraps after 24.9 days.
+            Dim lRes As Boolean = (((CLng(Environment.TickCount) - LastRefresh) And &HFFFFFFFFL) < (My.Settings.NbRefreshBeforeDel * My.Settings.IntervalRefreshList * 1000))
             If Not lRes AndAlso ClsUdp.msLstDistant.Contains(Me) Then
                 NHLog.AddLog("ClsDistant", "Suppression du client : {0}", Me, NHLog.EPrio.Tres_Important)
                 ClsUdp.msLstDistant.Remove(Me)
@@ -201,7 +202,7 @@ Friend NotInheritable Class ClsUdp
     ''' <summary>Redémarre l'interface réseau</summary>
     Public Shared Sub RestartNetwork()
         NHLog.AddLog("ClsUdp", "Redémarrage de l'interface réseau", NHLog.EPrio.Tres_Important)
-        UDP.StopThread(True, False)
+        UDP?.StopThread(True, False)
         With UDP
 
         End With
@@ -453,7 +454,7 @@ Friend NotInheritable Class ClsUdp
                         Else
                             ' liste de pseudo
                             For Each lDist In lDestination.Split(";"c)
-                                If Not msPseudo.ToLower.IndexOf(lDist.ToLower) = -1 Or msPseudo.ToLower Like lDist.ToLower Then lDestination = Pseudo
+                                If lDist.ToLower = msPseudo.ToLower OrElse msPseudo.ToLower Like lDist.ToLower Then lDestination = Pseudo
                             Next
                         End If
 
@@ -498,7 +499,8 @@ Friend NotInheritable Class ClsUdp
                 End Try
             Else
                 Threading.Thread.Sleep(100)
-                If Environment.TickCount - lHeureRetrich > (My.Settings.IntervalRefreshList * 1000) Then
+                ' Elapsed ms modulo 2^32: the tick count wraps after 24.9 days.
+                If ((CLng(Environment.TickCount) - lHeureRetrich) And &HFFFFFFFFL) > (My.Settings.IntervalRefreshList * 1000) Then
                     lBuffer.Clear()
                     lBuffer.Add(0)                      ' Question
                     lBuffer.AddRange(GetByteArray("*"))  ' a tout le monde

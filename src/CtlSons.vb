@@ -124,14 +124,17 @@ Friend Class CtlSons
         ElseIf Me.OptPerso.Checked Then
             Try
                 vPlayer = New SoundPlayer(Me.TxtFile.Text)
+                ' The file is read on Load, so a missing or broken file fails here and not in Play.
+                vPlayer.Load()
             Catch ex As Exception
+                vPlayer = Nothing
                 MessageBox.Show("Erreur lors de la lecture du fichier : " & ex.Message, "Son", _
                                 MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 AddLog("CtlSons.CmsPlay", "Exception lors de la lecture du fichier ""{0}"" : {1}", Me.TxtFile.Text, ex, EPrio.Erreur)
             End Try
         End If
 
-        ' No option checked, or a failed constructor, leaves no player, so nothing is played.
+        ' No option checked, or a file that failed to load, leaves no player, so nothing is played.
         If vPlayer Is Nothing Then Exit Sub
 
         vPlayer.Play()

@@ -23,6 +23,7 @@ Module MdlSound
         If My.Settings.SoundAck.Length Then
             Try
                 ss = New SoundPlayer(My.Settings.SoundAck)
+                ss.Load()
             Catch ex As Exception
                 ss = New SoundPlayer(My.Resources.SoundAck)
                 sObtaTo.AddLog("MdlSound.init", "Exception LoadSound {0} ""{1}"" : {2}", ESound.Ack, My.Settings.SoundAck, ex, sObtaTo.EPrio.Exception)
@@ -35,6 +36,7 @@ Module MdlSound
         If My.Settings.SoundAddClnt.Length Then
             Try
                 ss = New SoundPlayer(My.Settings.SoundAddClnt)
+                ss.Load()
             Catch ex As Exception
                 ss = New SoundPlayer(My.Resources.SoundAddClnt)
                 sObtaTo.AddLog("MdlSound.init", "Exception LoadSound {0} ""{1}"" : {2}", ESound.AddClient, My.Settings.SoundAddClnt, ex, sObtaTo.EPrio.Exception)
@@ -47,6 +49,7 @@ Module MdlSound
         If My.Settings.SoundRmvClnt.Length Then
             Try
                 ss = New SoundPlayer(My.Settings.SoundRmvClnt)
+                ss.Load()
             Catch ex As Exception
                 ss = New SoundPlayer(My.Resources.SoundRmvClnt)
                 sObtaTo.AddLog("MdlSound.init", "Exception LoadSound {0} ""{1}"" : {2}", ESound.RmvClient, My.Settings.SoundRmvClnt, ex, sObtaTo.EPrio.Exception)
@@ -59,6 +62,7 @@ Module MdlSound
         If My.Settings.SoundMsg.Length Then
             Try
                 ss = New SoundPlayer(My.Settings.SoundMsg)
+                ss.Load()
             Catch ex As Exception
                 ss = New SoundPlayer(My.Resources.SoundMessage)
                 sObtaTo.AddLog("MdlSound.init", "Exception LoadSound {0} ""{1}"" : {2}", ESound.Message, My.Settings.SoundMsg, ex, sObtaTo.EPrio.Exception)
@@ -71,6 +75,7 @@ Module MdlSound
         If My.Settings.SoundDeconnect.Length Then
             Try
                 ss = New SoundPlayer(My.Settings.SoundDeconnect)
+                ss.Load()
             Catch ex As Exception
                 ss = New SoundPlayer(My.Resources.SoundDeconnect)
                 sObtaTo.AddLog("MdlSound.init", "Exception LoadSound {0} ""{1}"" : {2}", ESound.Deconnect, My.Settings.SoundDeconnect, ex, sObtaTo.EPrio.Exception)
@@ -83,6 +88,7 @@ Module MdlSound
         If My.Settings.SoundReconnect.Length Then
             Try
                 ss = New SoundPlayer(My.Settings.SoundReconnect)
+                ss.Load()
             Catch ex As Exception
                 ss = New SoundPlayer(My.Resources.SoundConnect)
                 sObtaTo.AddLog("MdlSound.init", "Exception LoadSound {0} ""{1}"" : {2}", ESound.Connect, My.Settings.SoundReconnect, ex, sObtaTo.EPrio.Exception)
@@ -117,8 +123,8 @@ Module MdlSound
                 mLstSnd(pType).Play()
             End If
         Catch ex As Exception
-            ' A player built from a path does not open the file until Play, so a bad user file
-            ' fails here and that event stays silent.
+            ' Init loads the user's files. A player built from a path set later does not open the
+            ' file until Play, so a bad user file fails here and that event stays silent.
             sObtaTo.AddLog("Sons", "Le son {0} n'a pas pu être chargé : {1}", pType, ex, sObtaTo.EPrio.Warning)
         End Try
     End Sub
@@ -129,6 +135,8 @@ Module MdlSound
     Private Sub Setting_SettingChanging(ByVal sender As Object, ByVal e As System.Configuration.SettingChangingEventArgs)
         ' Check if event concerns this class
         Dim sSnd As ESound = ESound.Aucun
+        ' The event's own built-in sound, as in Init, for an empty or unusable path.
+        Dim sDef As IO.Stream = Nothing
         Select Case e.SettingName
             Case "Sons"
                 ' The event fires before the new value is stored, so it is read from e.NewValue
@@ -137,32 +145,38 @@ Module MdlSound
 
             Case "SoundAck"
                 sSnd = ESound.Ack
+                sDef = My.Resources.SoundAck
 
             Case "SoundMsg"
                 sSnd = ESound.Message
+                sDef = My.Resources.SoundMessage
 
             Case "SoundAddClnt"
                 sSnd = ESound.AddClient
+                sDef = My.Resources.SoundAddClnt
 
             Case "SoundRmvClnt"
                 sSnd = ESound.RmvClient
+                sDef = My.Resources.SoundRmvClnt
 
             Case "SoundDeconnect"
                 sSnd = ESound.Deconnect
+                sDef = My.Resources.SoundDeconnect
 
             Case "SoundReconnect"
                 sSnd = ESound.Connect
+                sDef = My.Resources.SoundConnect
 
         End Select
         If sSnd <> ESound.Aucun Then
             mLstSnd(sSnd).Dispose()
             If e.NewValue.ToString.Trim.Length = 0 Then
-                mLstSnd(sSnd) = New SoundPlayer(My.Resources.SoundAck)
+                mLstSnd(sSnd) = New SoundPlayer(sDef)
             Else
                 Try
                     mLstSnd(sSnd) = New SoundPlayer(e.NewValue.ToString)
                 Catch ex As Exception
-                    mLstSnd(sSnd) = New SoundPlayer(My.Resources.SoundAck)
+                    mLstSnd(sSnd) = New SoundPlayer(sDef)
                     sObtaTo.AddLog("Chngt sons", "{0} Ex non gérée fichier ""{1}"" : {2}", sSnd, e.NewValue, ex, sObtaTo.EPrio.Bug)
                     ' Cancelling keeps the previous path in the settings, even though the player
                     ' now uses the built-in sound.

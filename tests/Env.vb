@@ -90,14 +90,14 @@ Friend Module Env
 
     ''' <summary>Stops the UDP thread and keeps it from running: no socket, no datagram.</summary>
     Friend Sub Offline()
-        ClsBaseThread.StopAllThreads(False, True)
+        ClsBaseThread.StopAllThreads(True, True)
     End Sub
 
     ''' <summary>Back on 127.0.0.1 and the test port, with the UDP thread listening.</summary>
     Friend Sub Online()
         ElveVel.My.Settings.IPListen = "127.0.0.1"
         ElveVel.My.Settings.PortListen = CUShort(Port)
-        ClsBaseThread.StopAllThreads(True, True)
+        ClsBaseThread.StopAllThreads(False, True)
         Assert.True(WaitFor(Function() ClsUdp.IsConnected))
     End Sub
 

@@ -254,8 +254,13 @@ Public Class FormTests
                    lSnd.SndMsg.TxtFile.Text = lWav
                    lSnd.SndAck.OptPerso.Checked = True
                    lSnd.SndAck.TxtFile.Text = lWav & ".absent"
-                   lSnd.CmdOK.PerformClick()
                End Sub)
+            ' Playing a missing file tells so, and the dialog stays.
+            ClickLater(Sub() lSnd.SndAck.CmdPlay.PerformClick())
+            Dim lErr As Form = Dialog()
+            Assert.Equal("Son", UI(Function() lErr.Text))
+            UI(Sub() lErr.DialogResult = DialogResult.OK)
+            UI(Sub() lSnd.CmdOK.PerformClick())
             Assert.Equal(lWav, Settings.SoundMsg)
             Assert.Equal("", Settings.SoundAck)
 

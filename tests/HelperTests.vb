@@ -5,6 +5,7 @@ Public Class HelperTests
     Public Sub DelegateThreadRunsAgainWhenItsHandlerSaysSoAndStops()
         Dim lRuns As Integer = 0
         Dim lName As String = Nothing
+        Dim lEnded As Boolean = False
         Dim lThread As New ClsDelegateThread("Essai", Sub(t)
                                                           lName = Threading.Thread.CurrentThread.Name
                                                           lRuns += 1
@@ -12,12 +13,16 @@ Public Class HelperTests
                                                           While t.CanRun
                                                               Threading.Thread.Sleep(20)
                                                           End While
+                                                          Threading.Thread.Sleep(200)
+                                                          lEnded = True
                                                       End Sub, Function(t, ex) TypeOf ex Is InvalidOperationException)
         Assert.True(WaitFor(Function() lRuns = 3))
         Assert.Equal("Essai", lName)
         Assert.True(lThread.IsRun)
-        lThread.StopThread(True)
+        ' A hurried stop still gives the worker 5 s to end on its own.
+        lThread.StopThread(True, True)
         Assert.False(lThread.IsRun)
+        Assert.True(lEnded)
 
         ' Without a handler, or with one that says False, the first error ends the thread.
         Dim lSans, lRefus As Integer
@@ -43,10 +48,25 @@ Public Class HelperTests
                                                                     End While
                                                                 End Sub, "")
         Assert.True(WaitFor(Function() ClsBaseThread.GetObjects(Of ClsDelegateThread(Of String)).Contains(lLoop)))
+        Assert.Contains(lLoop, ClsBaseThread.GetObjects(GetType(ClsDelegateThread(Of String))))
+        Assert.DoesNotContain(lLoop, ClsBaseThread.GetObjects(GetType(ClsUdp)))
+        ' Workers that end while the list is read.
+        Dim lShort As New List(Of ClsDelegateThread)
+        For i As Integer = 1 To 200
+            lShort.Add(New ClsDelegateThread("Court", Sub(t) Threading.Thread.Sleep(0)))
+        Next
+        While lShort.Any(Function(t) t.IsRun)
+            ClsBaseThread.GetObjects(GetType(ClsDelegateThread))
+        End While
         Try
             ClsBaseThread.StopAllThreads(True, True)
             Assert.False(lLoop.IsRun)
             Assert.Empty(ClsBaseThread.GetObjects(GetType(ClsBaseThread)))
+            ' After a definitive stop, a new worker ends without running.
+            Dim lRan As Boolean = False
+            Dim lLate As New ClsDelegateThread("Tard", Sub(t) lRan = True)
+            Assert.True(WaitFor(Function() Not lLate.IsRun))
+            Assert.False(lRan)
         Finally
             Online()
         End Try

@@ -27,7 +27,8 @@ Public Class StartTests
             "<?xml version=""1.0"" encoding=""utf-8""?><configuration><configSections><sectionGroup name=""userSettings"" type=""System.Configuration.UserSettingsGroup, System, Version=4.0.0.0, Culture=neutral, PublicKeyToken=b77a5c561934e089"">" &
             "<section name=""ElveVel.My.MySettings"" type=""System.Configuration.ClientSettingsSection, System, Version=4.0.0.0, Culture=neutral, PublicKeyToken=b77a5c561934e089"" requirePermission=""false"" /></sectionGroup></configSections>" &
             "<userSettings><ElveVel.My.MySettings><setting name=""IPListen"" serializeAs=""String""><value>127.0.0.1</value></setting><setting name=""PortListen"" serializeAs=""String""><value>{0}</value></setting>" &
-            "<setting name=""Pseudo"" serializeAs=""String""><value>Zoe</value></setting></ElveVel.My.MySettings></userSettings></configuration>", lPort))
+            "<setting name=""Pseudo"" serializeAs=""String""><value>Zoe</value></setting><setting name=""SoundMsg"" serializeAs=""String""><value>{1}</value></setting>" &
+            "</ElveVel.My.MySettings></userSettings></configuration>", lPort, Path.Combine(lHome, "absent.wav")))
         Dim lLog As String = Path.Combine(lDir, "ElveVel.log")
         Using lNet As New Peer(lPort)
             Dim lFirst As Diagnostics.Process = StartExe(lExe, lHome)
@@ -40,6 +41,14 @@ Public Class StartTests
                 Assert.True(lSecond.WaitForExit(30000))
                 Assert.True(WaitFor(Function() ReadLog(lLog).Contains("Démarrage d'une nouvelle instance")))
                 Assert.False(lFirst.HasExited)
+                ' A message plays the message sound: its file is gone, so the built-in sound stands in.
+                lNet.Dispose()
+                Dim lMsg() As Byte = Datagram(3, "Bob", "Zoe", "x")
+                Using lBob As New UdpClient
+                    lBob.Send(lMsg, lMsg.Length, New IPEndPoint(IPAddress.Loopback, lPort))
+                End Using
+                Assert.False(lFirst.WaitForExit(3000))
+                Assert.Contains("Exception LoadSound", ReadLog(lLog))
             Finally
                 For Each lProcess As Diagnostics.Process In {lFirst, lSecond}
                     If lProcess IsNot Nothing AndAlso Not lProcess.HasExited Then lProcess.Kill()
@@ -102,12 +111,24 @@ Public Class StartTests
 
     <Fact>
     Public Sub UnhandledExceptionIsLoggedAndTheUserMayQuit()
-        Dim lArgs As New Microsoft.VisualBasic.ApplicationServices.UnhandledExceptionEventArgs(False, New InvalidOperationException("Essai"))
+        ' The framework hands each exception on with ExitApplication set: the user's answer decides.
         Dim lRaise As Reflection.MethodInfo = GetType(Microsoft.VisualBasic.ApplicationServices.WindowsFormsApplicationBase).GetMethod("OnUnhandledException", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        ClickLater(Sub() lRaise.Invoke(MyProject.Application, {lArgs}))
-        Dim lAsk As Form = Dialog()
-        UI(Sub() lAsk.DialogResult = DialogResult.Yes)
-        Assert.True(WaitFor(Function() lArgs.ExitApplication))
+        For Each lAnswer As DialogResult In {DialogResult.No, DialogResult.Yes}
+            Dim lArgs As New Microsoft.VisualBasic.ApplicationServices.UnhandledExceptionEventArgs(True, New InvalidOperationException("Essai"))
+            Dim lDone As Boolean = False
+            ClickLater(Sub()
+                           lRaise.Invoke(MyProject.Application, {lArgs})
+                           lDone = True
+                       End Sub)
+            Dim lAsk As Form = Dialog()
+            UI(Sub() lAsk.DialogResult = lAnswer)
+            Assert.True(WaitFor(Function() lDone))
+            Assert.Equal(lAnswer = DialogResult.Yes, lArgs.ExitApplication)
+        Next
         Assert.Contains("Exception non gérée : System.InvalidOperationException: Essai", Journal())
+        ' A disposed object is only logged, and the program goes on.
+        Dim lDisposed As New Microsoft.VisualBasic.ApplicationServices.UnhandledExceptionEventArgs(True, New ObjectDisposedException("Essai"))
+        UI(Sub() lRaise.Invoke(MyProject.Application, {lDisposed}))
+        Assert.False(lDisposed.ExitApplication)
     End Sub
 End Class

@@ -96,10 +96,10 @@ Public Class UdpTests
     Public Sub MessageReachesItsRecipientsOnly()
         Using lBob As New Peer
             ' Each message asks an ack, signed by its sender: only those for this pseudo get one.
-            For Each lDest As String In {"Ann", "Ann;Bob", "Zed*"}
+            For Each lDest As String In {"Ann", "Ann;Bob", "Zed*", "mo", "Ann;"}
                 lBob.Send(WithAck(Datagram(3, "Non " & lDest, lDest, "x")))
             Next
-            For Each lDest As String In {"Ann;Moi", "mo", "M*", "*", ""}
+            For Each lDest As String In {"Ann;Moi", "mOI", "M*", "*", ""}
                 lBob.Send(WithAck(Datagram(3, "Oui " & lDest, lDest, "x")))
                 Assert.Equal(Datagram(4, "Moi", "Oui " & lDest), lBob.Receive())
             Next
@@ -192,6 +192,8 @@ Public Class UdpTests
                     Assert.True(UI(Function() Main.TRefresh.Enabled))
                     ' The thread is gone before the network comes back.
                     Assert.True(WaitFor(Function() Not ClsBaseThread.GetObjects(Of ClsUdp).Any))
+                    ' Options' new port while the network is away: no thread to restart.
+                    ClsUdp.RestartNetwork()
                 Finally
                     NetworkAvailable = True
                 End Try

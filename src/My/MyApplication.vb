@@ -32,6 +32,8 @@ Namespace My
 
         Private Sub MyApplication_UnhandledException(ByVal sender As Object, ByVal e As Microsoft.VisualBasic.ApplicationServices.UnhandledExceptionEventArgs) Handles Me.UnhandledException
             NHLog.NHLog.AddLog("Application", "Exception non gérée : {0}", e.Exception, NHLog.NHLog.EPrio.Error)
+            ' The framework's default is to exit: only the user's Yes below ends the program.
+            e.ExitApplication = False
             ' Logged only: no dialog is shown and the application keeps running.
             If TypeOf e.Exception Is ObjectDisposedException Then Exit Sub
             ' No is the default button, so pressing Enter keeps the program running.
