@@ -124,7 +124,7 @@ Friend Class CtlSons
         ElseIf Me.OptPerso.Checked Then
             Try
                 vPlayer = New SoundPlayer(Me.TxtFile.Text)
-                ' The file is read on Load, so a missing or broken file fails here and not in Play.
+                ' The file is read on Load, so a missing file fails here and not in Play.
                 vPlayer.Load()
             Catch ex As Exception
                 vPlayer = Nothing
