@@ -1,6 +1,6 @@
 Imports ElveVel.My
 
-''' <summary>Jobs 4, 6, 7, 9, 10, 11, 12 and 14: the forms as a user drives them.</summary>
+''' <summary>The forms as a user drives them.</summary>
 Public Class FormTests
 
     <Fact>

@@ -1,4 +1,4 @@
-''' <summary>Job 18 and the byte helpers the protocol rests on.</summary>
+''' <summary>The thread helpers, and the byte helpers the protocol rests on.</summary>
 Public Class HelperTests
 
     <Fact>

@@ -1,7 +1,7 @@
 Imports System.IO
 Imports ElveVel.My
 
-''' <summary>Jobs 1, 16 and 17: the program as it is started, its log and its saved settings.</summary>
+''' <summary>The program as it is started, its log and its saved settings.</summary>
 Public Class StartTests
 
     <Fact>

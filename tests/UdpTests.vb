@@ -1,6 +1,6 @@
 Imports ElveVel.My
 
-''' <summary>Jobs 2, 3, 5, 8, 13 and 15: what peers send and what the program makes of it.</summary>
+''' <summary>What peers send and what the program makes of it.</summary>
 Public Class UdpTests
 
     <Fact>
