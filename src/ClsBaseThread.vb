@@ -63,11 +63,11 @@ Friend MustInherit Class ClsBaseThread
         End If
     End Sub
     'GetObjects of the given type (and of the types derived from it)
-    Friend Shared Function GetObjects(ByVal [Object] As Type) As List(Of ClsBaseThread)
+    Friend Shared Function GetObjects(ByVal pType As Type) As List(Of ClsBaseThread)
         Dim mLst As New List(Of ClsBaseThread)
         SyncLock msLstThread
             For Each mThread As ClsBaseThread In msLstThread
-                If [Object].IsInstanceOfType(mThread) Then
+                If pType.IsInstanceOfType(mThread) Then
                     mLst.Add(mThread)
                 End If
             Next

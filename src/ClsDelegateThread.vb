@@ -7,7 +7,7 @@ Friend NotInheritable Class ClsDelegateThread(Of TParam) : Inherits ClsBaseThrea
     ''' </summary>
     ''' <remarks>Le délégué recevra une copie de cette variable dans le thread crée</remarks>
     Private mParam As TParam
-    Private mSubThread As ClSubTread
+    Private mSubThread As SubThread
     Private mErrThread As ErrThread
     ''' <summary>
     ''' Exécute une action dans un nouveau thread
@@ -22,7 +22,7 @@ Friend NotInheritable Class ClsDelegateThread(Of TParam) : Inherits ClsBaseThrea
     ''' <remarks>Le pEx (Exception) du délégué indique le début du bug. 
     ''' Les exceptions soulevées durant le traitement de l'erreur sont gérées.
     ''' </remarks>
-    Public Sub New(ByVal pThreadName As String, ByVal pSubThread As ClSubTread, ByVal pParam As TParam, Optional ByVal pErrThread As ErrThread = Nothing)
+    Public Sub New(ByVal pThreadName As String, ByVal pSubThread As SubThread, ByVal pParam As TParam, Optional ByVal pErrThread As ErrThread = Nothing)
         'implémente un appel au constructeur de la classe de base
         MyBase.New(pThreadName)
 
@@ -56,7 +56,7 @@ Friend NotInheritable Class ClsDelegateThread(Of TParam) : Inherits ClsBaseThrea
     End Function
 
     Public Delegate Function ErrThread(ByVal pThread As ClsDelegateThread(Of TParam), ByVal pParams As TParam, ByVal pEx As Exception) As Boolean
-    Public Delegate Sub ClSubTread(ByVal pThread As ClsDelegateThread(Of TParam), ByVal pParams As TParam)
+    Public Delegate Sub SubThread(ByVal pThread As ClsDelegateThread(Of TParam), ByVal pParams As TParam)
 
     Public ReadOnly Property CanRun() As Boolean
         Get
@@ -74,7 +74,7 @@ End Class
 
 ''' <summary>Exécute une procédure dans un thread</summary>
 Friend NotInheritable Class ClsDelegateThread : Inherits ClsBaseThread
-    Private mSubThread As ClSubTread
+    Private mSubThread As SubThread
     Private mErrThread As ErrThread
     ''' <summary>
     ''' Exécute une action dans un nouveau thread
@@ -88,7 +88,7 @@ Friend NotInheritable Class ClsDelegateThread : Inherits ClsBaseThread
     ''' <remarks>Le pEx (Exception) du délégué indique le début du bug. 
     ''' Les exceptions soulevées durant le traitement de l'erreur sont gérées.
     ''' </remarks>
-    Public Sub New(ByVal pThreadName As String, ByVal pSubThread As ClSubTread, Optional ByVal pErrThread As ErrThread = Nothing)
+    Public Sub New(ByVal pThreadName As String, ByVal pSubThread As SubThread, Optional ByVal pErrThread As ErrThread = Nothing)
         'implémente un appel au constructeur de la classe de base
         MyBase.New(pThreadName)
 
@@ -119,7 +119,7 @@ Friend NotInheritable Class ClsDelegateThread : Inherits ClsBaseThread
     End Function
 
     Public Delegate Function ErrThread(ByVal pThread As ClsDelegateThread, ByVal pEx As Exception) As Boolean
-    Public Delegate Sub ClSubTread(ByVal pThread As ClsDelegateThread)
+    Public Delegate Sub SubThread(ByVal pThread As ClsDelegateThread)
 
     ''' <summary>Retourne l'état de la propriété On/Off du thread </summary>
     Public ReadOnly Property CanRun() As Boolean
