@@ -15,12 +15,12 @@ Friend Class CtlPopBase
         Dim lNow As Integer = Environment.TickCount
         If mIncrease Then
             ' Augmentation de la hauteur
-            Me.Height = mHeigth * (Min(mStart + 1000, lNow) - mStart) / 1000
+            Me.Height = FullHeight * (Min(mStart + 1000, lNow) - mStart) / 1000
             If mStart + 1000 < lNow Then mIncrease = False
         Else
             ' Réduction de la hauteur
             If mEnd <= lNow Then
-                Me.Height = Max(CDbl(mHeigth) * (1 - (Min(mEnd + 1000, lNow) - mEnd) / 1000), CDbl(1))
+                Me.Height = Max(FullHeight * (1 - (Min(mEnd + 1000, lNow) - mEnd) / 1000), 1.0)
                 If mEnd + 1000 <= lNow Then
                     Me.Parent.Controls.Remove(Me)
                     Dispose()
@@ -29,7 +29,7 @@ Friend Class CtlPopBase
         End If
     End Sub
 
-    Protected Overridable ReadOnly Property mHeigth() As Integer
+    Protected Overridable ReadOnly Property FullHeight() As Integer
         Get
             Return 30
         End Get

@@ -14,7 +14,7 @@ Friend NotInheritable Class CtlPopLbl
     ''' <summary>
     ''' The popup takes the label's height, so this panel is one line of text tall.
     ''' </summary>
-    Protected Overrides ReadOnly Property mHeigth() As Integer
+    Protected Overrides ReadOnly Property FullHeight() As Integer
         Get
             Return Lbl.Height
         End Get

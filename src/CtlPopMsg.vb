@@ -8,7 +8,7 @@ Friend NotInheritable Class CtlPopMsg
     ''' <summary>
     ''' A fixed height leaves room for the multiline message under the sender label.
     ''' </summary>
-    Protected Overrides ReadOnly Property mHeigth() As Integer
+    Protected Overrides ReadOnly Property FullHeight() As Integer
         Get
             Return 200
         End Get
