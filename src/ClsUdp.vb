@@ -187,10 +187,7 @@ Friend NotInheritable Class ClsUdp
     ''' <summary>Met à jour le statu de tout les connecté</summary>
     Public Shared Sub RefreshState()
         Try
-            Dim lPrintF As Integer
             With UDP
-                lPrintF = .msLstDistant.Count
-
                 For lIndex As Integer = .msLstDistant.Count - 1 To 0 Step -1
                     .msLstDistant(lIndex).Expired()
                 Next
@@ -318,11 +315,11 @@ Friend NotInheritable Class ClsUdp
         If Not mCanRun Then Exit Sub
 
         Dim lBuffer As New List(Of Byte)
-        Dim lHeureRetrich As Integer
+        Dim lHeureRefresh As Integer
 
         mUdp = New UdpClient
         mUdp.ExclusiveAddressUse = False
-        mUdp.Client.Bind(New IPEndPoint(IPAddress.Parse("0.0.0.0"), My.Settings.PortListen))
+        mUdp.Client.Bind(New IPEndPoint(IPAddress.Any, My.Settings.PortListen))
 
         If CInt(My.Settings.IPListen.Split("."c)(0)) >= 224 And CInt(My.Settings.IPListen.Split("."c)(0)) <= 239 Then
             mUdp.JoinMulticastGroup(IPAddress.Parse(My.Settings.IPListen), My.Settings.IPTTL)
@@ -341,7 +338,7 @@ Friend NotInheritable Class ClsUdp
         lBuffer.AddRange(GetByteArray("*"))
         Send(lBuffer)   ' Demande a toute les personnes connecté de renvoyé leurs pseudo
 
-        lHeureRetrich = 0
+        lHeureRefresh = 0
         Do
             If mUdp.Available > 0 Then
                 ' Le client 
@@ -500,7 +497,7 @@ Friend NotInheritable Class ClsUdp
             Else
                 Threading.Thread.Sleep(100)
                 ' Elapsed ms modulo 2^32: the tick count wraps after 24.9 days.
-                If ((CLng(Environment.TickCount) - lHeureRetrich) And &HFFFFFFFFL) > (My.Settings.IntervalRefreshList * 1000) Then
+                If ((CLng(Environment.TickCount) - lHeureRefresh) And &HFFFFFFFFL) > (My.Settings.IntervalRefreshList * 1000) Then
                     lBuffer.Clear()
                     lBuffer.Add(0)                      ' Question
                     lBuffer.AddRange(GetByteArray("*"))  ' a tout le monde
@@ -509,7 +506,7 @@ Friend NotInheritable Class ClsUdp
 
                     RefreshState()
 
-                    lHeureRetrich = Environment.TickCount
+                    lHeureRefresh = Environment.TickCount
                 End If
             End If
 
@@ -527,10 +524,10 @@ Friend NotInheritable Class ClsUdp
             NHLog.AddLog("Thread UDP", "thread avorté", NHLog.EPrio.Erreur)
         ElseIf TypeOf pEx Is SocketException Then
             Select Case CType(pEx, SocketException).NativeErrorCode
-                Case 10065
+                Case SocketError.HostUnreachable
                     lNotSleep = True
                     NHLog.AddLog("Thread UDP", "Non connecté à un réseau physique", NHLog.EPrio.Erreur)
-                Case 10048  ' port déjà utilisé
+                Case SocketError.AddressAlreadyInUse
                     NHLog.AddLog("Thread UDP", "Interface réseau déjà utilisée", NHLog.EPrio.Erreur)
                     If MessageBox.Show("Le port est déjà utilisé par une autre application, voulez-vous arrêter l'application ?", "Erreur UDP", MessageBoxButtons.YesNo, MessageBoxIcon.Stop) = DialogResult.Yes Then
                         lQuit = True
