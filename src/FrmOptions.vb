@@ -8,10 +8,10 @@ Friend Class FrmOptions
         UDDel.Value = My.Settings.NbRefreshBeforeDel
 
         ' Popup bits are 1 new client, 2 removed client, 4 message, 8 acknowledgement.
-        ChkPopAck.Checked = (My.Settings.Popups And 8) > 0
-        ChkPopMsg.Checked = (My.Settings.Popups And 4) > 0
-        ChkPopNew.Checked = (My.Settings.Popups And 1) > 0
-        ChkPopRmv.Checked = (My.Settings.Popups And 2) > 0
+        ChkPopAck.Checked = (My.Settings.Popups And EPopups.Ack) > 0
+        ChkPopMsg.Checked = (My.Settings.Popups And EPopups.Message) > 0
+        ChkPopNew.Checked = (My.Settings.Popups And EPopups.AddClient) > 0
+        ChkPopRmv.Checked = (My.Settings.Popups And EPopups.RmvClient) > 0
         TBPopOpacity.Value = My.Settings.Opacity
 
         UDPopDelay.Value = My.Settings.PopupTimeOut
@@ -35,13 +35,13 @@ Friend Class FrmOptions
 
         ' Sound bits reuse the popup values for the same events and add 16 for connect and 32 for
         ' disconnect.
-        ChkSndConnect.Checked = (My.Settings.Sons And 16) <> 0
-        ChkSndDeconnect.Checked = (My.Settings.Sons And 32) <> 0
+        ChkSndConnect.Checked = (My.Settings.Sons And ESound.Connect) <> 0
+        ChkSndDeconnect.Checked = (My.Settings.Sons And ESound.Deconnect) <> 0
 
-        ChkSndMsg.Checked = (My.Settings.Sons And 4) <> 0
-        ChkSndAck.Checked = (My.Settings.Sons And 8) <> 0
-        ChkSndAddClnt.Checked = (My.Settings.Sons And 1) <> 0
-        ChkSndRmvClnt.Checked = (My.Settings.Sons And 2) <> 0
+        ChkSndMsg.Checked = (My.Settings.Sons And ESound.Message) <> 0
+        ChkSndAck.Checked = (My.Settings.Sons And ESound.Ack) <> 0
+        ChkSndAddClnt.Checked = (My.Settings.Sons And ESound.AddClient) <> 0
+        ChkSndRmvClnt.Checked = (My.Settings.Sons And ESound.RmvClient) <> 0
 
         ChkLog.Checked = My.Settings.ShowLog
 
@@ -80,10 +80,10 @@ Friend Class FrmOptions
         Dim RestartNetwork As Boolean
         ' Acknowledgement plus message gives 8 + 4 = 12.
         Dim Flags As Integer = 0
-        If ChkPopAck.Checked Then Flags += 8
-        If ChkPopMsg.Checked Then Flags += 4
-        If ChkPopNew.Checked Then Flags += 1
-        If ChkPopRmv.Checked Then Flags += 2
+        If ChkPopAck.Checked Then Flags += EPopups.Ack
+        If ChkPopMsg.Checked Then Flags += EPopups.Message
+        If ChkPopNew.Checked Then Flags += EPopups.AddClient
+        If ChkPopRmv.Checked Then Flags += EPopups.RmvClient
         My.Settings.Popups = Flags
 
         My.Settings.Opacity = TBPopOpacity.Value
@@ -102,12 +102,12 @@ Friend Class FrmOptions
         If RestartNetwork Then ClsUdp.RestartNetwork()
 
         Flags = 0
-        Flags += MdlFriend.IIF(Of Integer)(ChkSndConnect.Checked, 16, 0)
-        Flags += MdlFriend.IIF(Of Integer)(ChkSndDeconnect.Checked, 32, 0)
-        Flags += MdlFriend.IIF(Of Integer)(ChkSndMsg.Checked, 4, 0)
-        Flags += MdlFriend.IIF(Of Integer)(ChkSndAck.Checked, 8, 0)
-        Flags += MdlFriend.IIF(Of Integer)(ChkSndAddClnt.Checked, 1, 0)
-        Flags += MdlFriend.IIF(Of Integer)(ChkSndRmvClnt.Checked, 2, 0)
+        Flags += MdlFriend.IIF(Of Integer)(ChkSndConnect.Checked, ESound.Connect, 0)
+        Flags += MdlFriend.IIF(Of Integer)(ChkSndDeconnect.Checked, ESound.Deconnect, 0)
+        Flags += MdlFriend.IIF(Of Integer)(ChkSndMsg.Checked, ESound.Message, 0)
+        Flags += MdlFriend.IIF(Of Integer)(ChkSndAck.Checked, ESound.Ack, 0)
+        Flags += MdlFriend.IIF(Of Integer)(ChkSndAddClnt.Checked, ESound.AddClient, 0)
+        Flags += MdlFriend.IIF(Of Integer)(ChkSndRmvClnt.Checked, ESound.RmvClient, 0)
         My.Settings.Sons = Flags
 
         My.Settings.ShowLog = ChkLog.Checked

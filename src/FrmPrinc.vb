@@ -186,7 +186,7 @@ Friend Class FrmPrinc
     Private Sub Udp_Ack(pSender As ClsUdp, pDistant As ClsUdp.ClsDistant)
         ' Bit 8 of the Popups setting suppresses the ack window. It is checked before marshalling,
         ' so nothing is queued on the UI thread.
-        If (My.Settings.Popups And 8) > 0 Then Exit Sub
+        If (My.Settings.Popups And EPopups.Ack) > 0 Then Exit Sub
         If InvokeRequired Then
             Invoke(New ClsUdp.EvtAck(AddressOf Udp_Ack), pSender, pDistant)
         Else
